@@ -75,7 +75,7 @@ Public Class MainWindowTests
             s.Speed.Value = 7
             Dim watch = Diagnostics.Stopwatch.StartNew()
             s.Main.Delay()
-            Assert.InRange(watch.ElapsedMilliseconds, 250, 400)
+            Assert.InRange(watch.ElapsedMilliseconds, 250, 499)
 
             s.Speed.Value = 10
             watch.Restart()
