@@ -23,6 +23,8 @@ Public Class frmMain
     Private intConstraintChecks As Int32
     Private intSpacePruned As Int32
     Private blnFinishBackMarking As Boolean
+    Private blnSearching As Boolean
+    Private blnRestart As Boolean
     Private intRColorPruned As Int32
     Private intGColorPruned As Int32
 
@@ -376,6 +378,7 @@ Public Class frmMain
 
             End If
             blnFinishBackMarking = True
+            blnRestart = False
             logWrite("BackMarking stopped...", 1)
             cmdStart.Text = "Re&start"
             Exit Sub
@@ -390,9 +393,19 @@ Public Class frmMain
         End If
 
         cmdStart.Text = "&Stop"
-        ' InitSimulation clears the stop flag and the marks before the new search begins.
-        InitSimulation()
-        BackMarking()
+        ' A stopped search may still be paused in Delay. It returns here first, and the click that
+        ' started it runs the new search.
+        blnRestart = True
+        If blnSearching Then Exit Sub
+        blnSearching = True
+        Do While blnRestart
+            blnRestart = False
+            cmdStart.Text = "&Stop"
+            ' InitSimulation clears the stop flag and the marks before the new search begins.
+            InitSimulation()
+            BackMarking()
+        Loop
+        blnSearching = False
     End Sub
 
     Public Sub gDrawBoard()
@@ -438,6 +451,13 @@ Public Class frmMain
 
         oGraph.DrawString("Low", unitFont, BlackTextBrush, (Data.Cols + 1) * 50 + 12, 4)
         oGraph.DrawString("Unit", unitFont, BlackTextBrush, (Data.Cols + 1) * 50 + 12, 26)
+        oGraph.Dispose()
+        pColPen.Dispose()
+        boardFont.Dispose()
+        unitFont.Dispose()
+        GraySquareBrush.Dispose()
+        WhiteSquareBrush.Dispose()
+        BlackTextBrush.Dispose()
     End Sub
 
     Public Sub gDrawLowUnit(ByVal pRow As Object, ByVal pValue As Object)
@@ -456,6 +476,11 @@ Public Class frmMain
         End If
 
         oGraph.DrawString(pValue, boardFont, BlackTextBrush, (Data.Cols + 1) * 50 + 20, pRow * 50 + 10)
+        oGraph.Dispose()
+        boardFont.Dispose()
+        GraySquareBrush.Dispose()
+        WhiteSquareBrush.Dispose()
+        BlackTextBrush.Dispose()
 
     End Sub
 
@@ -470,6 +495,9 @@ Public Class frmMain
 
         'Focus selected row pointer
         oGraph.FillEllipse(FocusBrush, 30, pRow * 50 + 15, 15, 15)
+        oGraph.Dispose()
+        BackGroundBrush.Dispose()
+        FocusBrush.Dispose()
     End Sub
 
     ' Draws a queen in board picture box
@@ -503,6 +531,8 @@ Public Class frmMain
         Dim oGraph As Graphics = Graphics.FromImage(bmpBoard)
 
         oGraph.FillPolygon(QueenBackGroundBrush, QueenPolygon)
+        oGraph.Dispose()
+        QueenBackGroundBrush.Dispose()
 
     End Sub
 
@@ -517,16 +547,20 @@ Public Class frmMain
             Case 1 ' Check square
                 FocusBackgroundBrush = New SolidBrush(System.Drawing.Color.FromArgb(100, System.Drawing.Color.Blue))
                 oGraph.FillRectangle(FocusBackgroundBrush, pCol * 50 + 2, pRow * 50 + 2, 46, 46)
+                FocusBackgroundBrush.Dispose()
             Case 2 ' Square skipped by its mark, X with varying colors
                 SquarePen = New Pen(System.Drawing.Color.FromArgb(50, intRColorPruned, intGColorPruned, 0), 5)
                 oGraph.DrawLine(SquarePen, pCol * 50 + 2, pRow * 50 + 2, pCol * 50 + 44, pRow * 50 + 44)
                 oGraph.DrawLine(SquarePen, pCol * 50 + 2, pRow * 50 + 44, pCol * 50 + 44, pRow * 50 + 2)
+                SquarePen.Dispose()
             Case 3 ' Past queen not checked again, triangle with varying colors
                 SquarePen = New Pen(System.Drawing.Color.FromArgb(50, intRColorPruned, intGColorPruned, 0), 5)
                 oGraph.DrawLine(SquarePen, pCol * 50 + 2, pRow * 50 + 44, pCol * 50 + 22, pRow * 50 + 2)
                 oGraph.DrawLine(SquarePen, pCol * 50 + 22, pRow * 50 + 2, pCol * 50 + 44, pRow * 50 + 44)
                 oGraph.DrawLine(SquarePen, pCol * 50 + 2, pRow * 50 + 44, pCol * 50 + 44, pRow * 50 + 44)
+                SquarePen.Dispose()
         End Select
+        oGraph.Dispose()
     End Sub
 
     Public Sub gDrawText(ByVal pText As String, ByVal pRow As Int32, ByVal pCol As Int32, ByVal pColor As System.Drawing.Color)
@@ -542,6 +576,9 @@ Public Class frmMain
         Dim oGraph As Graphics = Graphics.FromImage(bmpBoard)
 
         oGraph.DrawString(pText, TextFont, TextBrush, intX, intY)
+        oGraph.Dispose()
+        TextFont.Dispose()
+        TextBrush.Dispose()
     End Sub
 
     Public Sub gClearSquare(ByVal pRow As Int32, ByVal pCol As Int32)
@@ -556,6 +593,8 @@ Public Class frmMain
             BackgroundBrush = New SolidBrush(White)
             oGraph.FillRectangle(BackgroundBrush, pCol * 50 + 2, pRow * 50 + 2, 46, 46)
         End If
+        oGraph.Dispose()
+        BackgroundBrush.Dispose()
     End Sub
 
     Public Sub gInitForm()

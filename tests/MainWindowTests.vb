@@ -66,6 +66,18 @@ Public Class MainWindowTests
             Assert.Equal("Re&start", s.Click())
             Assert.Equal({"Stop", "Solution", "Restart", "Stop"}, s.Boxes)
             Assert.Contains("BackMarking stopped...", s.Log)
+
+            ' Restart clicked while the stopped search is still paused in Delay.
+            Dim restart = New MethodInvoker(AddressOf CType(s.Find("cmdStart"), Button).PerformClick)
+            AddHandler s.Find("txtLog").TextChanged,
+                Sub() If s.LastLine = "BackMarking stopped..." Then s.Main.BeginInvoke(restart)
+            s.Boxes.Clear()
+            s.Solutions.Clear()
+            s.StopClicks = 1
+            Assert.Equal("Re&start", s.Click())
+            Assert.Equal({"Restart", "Stop", "Restart", "Solution"}, s.Boxes)
+            Assert.Equal({First}, s.Solutions)
+            Assert.Equal("Solution found: " & First, s.LastLine)
         End Using
     End Sub
 
