@@ -47,7 +47,7 @@ Public Class frmMain
     ''' <summary>
     ''' Count of solutions. 0 changes how BackTrackTo updates LowUnit.
     ''' </summary>
-    Private intSolFound As Object
+    Private intSolFound As Int32
 
 
     Public Sub InitData()
@@ -460,7 +460,7 @@ Public Class frmMain
         BlackTextBrush.Dispose()
     End Sub
 
-    Public Sub gDrawLowUnit(ByVal pRow As Object, ByVal pValue As Object)
+    Public Sub gDrawLowUnit(ByVal pRow As Int32, ByVal pValue As Int32)
 
         Dim boardFont As New System.Drawing.Font("Arial", 20, FontStyle.Bold)
         Dim GraySquareBrush As New SolidBrush(Gray)
@@ -484,7 +484,7 @@ Public Class frmMain
 
     End Sub
 
-    Public Sub gFocusActualRow(ByVal pRow As Object)
+    Public Sub gFocusActualRow(ByVal pRow As Int32)
         Dim BackGroundBrush As New SolidBrush(Me.picBoard.BackColor)
         Dim FocusBrush As New SolidBrush(Red)
         picBoard.Image = bmpBoard
@@ -510,7 +510,7 @@ Public Class frmMain
         Dim QueenPolygon() As System.Drawing.Point
         ' Centre of the square. Example: pCol 3 gives 175, the middle of 150..200.
         Dim intX As Int32 = (pCol + 1) * 50 - 25
-        Dim intY As Object = (pRow + 1) * 50 - 25
+        Dim intY As Int32 = (pRow + 1) * 50 - 25
 
         gClearSquare(pRow, pCol)
         Dim arrPoints(10) As System.Drawing.Point
@@ -568,7 +568,7 @@ Public Class frmMain
         Dim TextFont As New System.Drawing.Font("Arial", 30, FontStyle.Bold)
         ' Places the text 6 px inside the square's left edge.
         Dim intX As Int32 = (pCol + 1) * 50 - 44
-        Dim intY As Object = (pRow) * 50 + 2
+        Dim intY As Int32 = (pRow) * 50 + 2
 
         gClearSquare(pRow, pCol)
 
