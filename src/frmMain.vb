@@ -507,7 +507,6 @@ Public Class frmMain
                           ByVal pColor As System.Drawing.Color)
 
         Dim QueenBackGroundBrush As New SolidBrush(pColor)
-        Dim QueenPolygon() As System.Drawing.Point
         ' Centre of the square. Example: pCol 3 gives 175, the middle of 150..200.
         Dim intX As Int32 = (pCol + 1) * 50 - 25
         Dim intY As Int32 = (pRow + 1) * 50 - 25
@@ -525,12 +524,11 @@ Public Class frmMain
         arrPoints(8) = New System.Drawing.Point(intX + 12, intY + 10)
         arrPoints(9) = New System.Drawing.Point(intX + 16, intY - 12)
         arrPoints(10) = New System.Drawing.Point(intX + 18, intY + 20)
-        QueenPolygon = arrPoints
 
         picBoard.Image = bmpBoard
         Dim oGraph As Graphics = Graphics.FromImage(bmpBoard)
 
-        oGraph.FillPolygon(QueenBackGroundBrush, QueenPolygon)
+        oGraph.FillPolygon(QueenBackGroundBrush, arrPoints)
         oGraph.Dispose()
         QueenBackGroundBrush.Dispose()
 
@@ -568,7 +566,7 @@ Public Class frmMain
         Dim TextFont As New System.Drawing.Font("Arial", 30, FontStyle.Bold)
         ' Places the text 6 px inside the square's left edge.
         Dim intX As Int32 = (pCol + 1) * 50 - 44
-        Dim intY As Int32 = (pRow) * 50 + 2
+        Dim intY As Int32 = pRow * 50 + 2
 
         gClearSquare(pRow, pCol)
 
