@@ -260,7 +260,7 @@ Public Class frmMain
 
                                 intSolFound = intSolFound + 1
                                 If MessageBox.Show("Solution " & intSolFound & " found: " & strSolution & _
-                                                    ChrW(13) & ChrW(10) & _
+                                                    vbCrLf & _
                                                     "Find next solution?", _
                                                     "BackMarking", _
                                                     MessageBoxButtons.YesNo, _
@@ -615,9 +615,9 @@ Public Class frmMain
         Dim sMessage As String
         Select Case pLevel
             Case 1
-                sMessage = pText & ChrW(13) & ChrW(10)
+                sMessage = pText & vbCrLf
             Case 2
-                sMessage = "     " & pText & ChrW(13) & ChrW(10)
+                sMessage = "     " & pText & vbCrLf
         End Select
         txtLog.AppendText(sMessage)
     End Sub
